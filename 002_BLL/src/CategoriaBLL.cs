@@ -24,7 +24,7 @@ namespace BLL
 			DataSet resultadoDS = new DataSet();
 			// Definir o procedure que deverá ser utilizado para acessar os dados na base de dados
 			nomeStoredProcedure = "ListaCategorias";
-			resultadoDS = (DataSet)DALGeneric.AcessoGenericoDB.ExecutarComando("SQLServer", nomeStoredProcedure, CommandType.StoredProcedure, null, DALGeneric.AcessoGenericoDB.TipoDeComando.Dataset);
+			resultadoDS = (DataSet)DALGeneric.AcessoGenericoDB.ExecutarComando("SQLServer", nomeStoredProcedure, CommandType.StoredProcedure, null, DALGeneric.AcessoGenericoDB.TipoDeComando.ExecuteDataSet);
 			return resultadoDS;
 		}
 		// Métodos DataTable
