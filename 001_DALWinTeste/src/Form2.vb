@@ -115,12 +115,16 @@ Public Class Form2
 
         Try
             Dim spNome As String = "listaContatoPorId"
-            AcessoGenericoDB.ExecutarComando("MySQL", spNome, CommandType.StoredProcedure, parmTb, AcessoGenericoDB.TipoDeComando.ExecuteNonQuery)
+            dgvContatos.DataSource = AcessoGenericoDB.ExecutarComando("MySQL", spNome, CommandType.StoredProcedure, parmTb, AcessoGenericoDB.TipoDeComando.ExecuteDataSet).Tables(0)
 
         Catch ex As Exception
             MessageBox.Show("Erro : " & ex.Message, "Erro ao acessar o banco de dados", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
 
+    End Sub
+
+    Private Sub btnFechar_Click(sender As Object, e As EventArgs) Handles btnFechar.Click
+        Close()
     End Sub
 End Class

@@ -107,6 +107,23 @@ Public Class Form2Testes
         Assert.Equal("M", form.Controls("txtSexo").Text)
     End Sub
 
+    <Fact>
+    Public Sub LocalizarMostraSoOContato()
+        Dim id As Integer = Inserir(nomeUnico)
+        Inserir(nomeUnico)
+        Abrir()
+        Preencher(id, "")
+        Clicar("btnLocalizar")
+        Assert.Equal(id, Grade().Rows.Cast(Of DataGridViewRow)().Single(Function(l) Not l.IsNewRow).Cells(0).Value)
+    End Sub
+
+    <Fact>
+    Public Sub SairFechaAJanela()
+        Abrir()
+        Clicar("btnFechar")
+        Assert.True(form.IsDisposed)
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         relogio.Dispose()
         form.Dispose()
