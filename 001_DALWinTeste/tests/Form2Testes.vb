@@ -7,6 +7,7 @@ Public Class Form2Testes
 
     Private ReadOnly form As New Form2()
     Private ReadOnly caixas As New List(Of String)
+    Private ReadOnly nomeUnico As String = "Teste " & Guid.NewGuid().ToString("N")
     Private WithEvents relogio As New Timer With {.Interval = 300}
 
     Private Sub Abrir()
@@ -57,8 +58,6 @@ Public Class Form2Testes
         Return CType(form.Controls("dgvContatos"), DataGridView)
     End Function
 
-    Private ReadOnly nomeUnico As String = "Teste " & Guid.NewGuid().ToString("N")
-
     <Fact>
     Public Sub AoAbrirListaOsContatos()
         Dim id As Integer = Inserir(nomeUnico)
@@ -82,8 +81,9 @@ Public Class Form2Testes
         Abrir()
         Preencher(id, nomeUnico)
         Clicar("btnAlterar")
-        Assert.Equal(nomeUnico, Contato(id)("nome"))
-        Assert.Equal(nomeUnico & "@teste", Contato(id)("email"))
+        Dim linha As DataRow = Contato(id)
+        Assert.Equal(nomeUnico, linha("nome"))
+        Assert.Equal(nomeUnico & "@teste", linha("email"))
     End Sub
 
     <Fact>
