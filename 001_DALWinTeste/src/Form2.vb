@@ -51,14 +51,12 @@ Public Class Form2
 
     Private Sub btnExcluir_Click(sender As Object, e As EventArgs) Handles btnExcluir.Click
 
-        ' Runs before the Try, so an empty or non-numeric code raises a FormatException here
-        ' instead of reaching the error message box below.
-        Dim id As Integer = Convert.ToInt32(txtCodigo.Text)
-
-        Dim parmTb As List(Of DbParameter) = New List(Of DbParameter)()
-        parmTb.Add(AcessoGenericoDB.CriarParametro("_id", DbType.Int32, id))
-
         Try
+            Dim id As Integer = Convert.ToInt32(txtCodigo.Text)
+
+            Dim parmTb As List(Of DbParameter) = New List(Of DbParameter)()
+            parmTb.Add(AcessoGenericoDB.CriarParametro("_id", DbType.Int32, id))
+
             Dim spNome As String = "deletaContato"
             AcessoGenericoDB.ExecutarComando("MySQL", spNome, CommandType.StoredProcedure, parmTb, AcessoGenericoDB.TipoDeComando.ExecuteNonQuery)
 
@@ -69,19 +67,18 @@ Public Class Form2
     End Sub
 
     Private Sub btnAlterar_Click(sender As Object, e As EventArgs) Handles btnAlterar.Click
-        ' This parse sits outside the Try, so an empty or non-numeric code fails here.
-        Dim id As Integer = Convert.ToInt32(txtCodigo.Text)
-        Dim nome As String = txtNome.Text
-        Dim email As String = txtEmail.Text
-        Dim sexo As String = txtSexo.Text
-
-        Dim parmTb As List(Of DbParameter) = New List(Of DbParameter)()
-        parmTb.Add(AcessoGenericoDB.CriarParametro("_id", DbType.String, id))
-        parmTb.Add(AcessoGenericoDB.CriarParametro("_nome", DbType.String, nome))
-        parmTb.Add(AcessoGenericoDB.CriarParametro("_email", DbType.String, email))
-        parmTb.Add(AcessoGenericoDB.CriarParametro("_sexo", DbType.String, sexo))
-
         Try
+            Dim id As Integer = Convert.ToInt32(txtCodigo.Text)
+            Dim nome As String = txtNome.Text
+            Dim email As String = txtEmail.Text
+            Dim sexo As String = txtSexo.Text
+
+            Dim parmTb As List(Of DbParameter) = New List(Of DbParameter)()
+            parmTb.Add(AcessoGenericoDB.CriarParametro("_id", DbType.String, id))
+            parmTb.Add(AcessoGenericoDB.CriarParametro("_nome", DbType.String, nome))
+            parmTb.Add(AcessoGenericoDB.CriarParametro("_email", DbType.String, email))
+            parmTb.Add(AcessoGenericoDB.CriarParametro("_sexo", DbType.String, sexo))
+
             Dim spNome As String = "atualizaContato"
             AcessoGenericoDB.ExecutarComando("MySQL", spNome, CommandType.StoredProcedure, parmTb, AcessoGenericoDB.TipoDeComando.ExecuteNonQuery)
 
@@ -107,13 +104,12 @@ Public Class Form2
 
     Private Sub btnLocalizar_Click(sender As Object, e As EventArgs) Handles btnLocalizar.Click
 
-        ' This parse sits outside the Try, so an empty or non-numeric code fails here.
-        Dim id As Integer = Convert.ToInt32(txtCodigo.Text)
-
-        Dim parmTb As List(Of DbParameter) = New List(Of DbParameter)()
-        parmTb.Add(AcessoGenericoDB.CriarParametro("_id", DbType.Int32, id))
-
         Try
+            Dim id As Integer = Convert.ToInt32(txtCodigo.Text)
+
+            Dim parmTb As List(Of DbParameter) = New List(Of DbParameter)()
+            parmTb.Add(AcessoGenericoDB.CriarParametro("_id", DbType.Int32, id))
+
             Dim spNome As String = "listaContatoPorId"
             dgvContatos.DataSource = AcessoGenericoDB.ExecutarComando("MySQL", spNome, CommandType.StoredProcedure, parmTb, AcessoGenericoDB.TipoDeComando.ExecuteDataSet).Tables(0)
 

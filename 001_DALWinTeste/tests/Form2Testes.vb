@@ -118,6 +118,16 @@ Public Class Form2Testes
     End Sub
 
     <Fact>
+    Public Sub CodigoVazioMostraOErro()
+        Abrir()
+        Preencher("", nomeUnico)
+        For Each botao As String In {"btnExcluir", "btnAlterar", "btnLocalizar"}
+            CType(form.Controls(botao), Button).PerformClick()
+        Next
+        Assert.Equal(Enumerable.Repeat("Erro ao acessar o banco de dados", 3), caixas)
+    End Sub
+
+    <Fact>
     Public Sub SairFechaAJanela()
         Abrir()
         Clicar("btnFechar")
