@@ -61,8 +61,7 @@ namespace BLL
 				{
 					myCategoria = new Categoria();
 					myCategoria.CategoriaId = Conversions.ToInteger(row["id"]);
-					// The name is read from the "evento" column, not "nome" as in the list method.
-					myCategoria.Nome = Conversions.ToString(row["evento"]);
+					myCategoria.Nome = Conversions.ToString(row["nome"]);
 					lista.Add(myCategoria);
 				}
 				return lista;

@@ -44,10 +44,10 @@ public class CategoriaBLLTestes : IDisposable
 	}
 
 	[Fact]
-	public void getCategoriasLeIdEEvento()
+	public void getCategoriasLeIdENome()
 	{
 		var categoria = new CategoriaBLL().getCategorias(null).Single(c => c.CategoriaId == id);
-		Assert.Equal(nome + " evento", categoria.Nome);
+		Assert.Equal(nome, categoria.Nome);
 	}
 
 	[Fact]
