@@ -12,7 +12,7 @@ Public Class Form2
     ''' </summary>
     Private Sub carregaContatos()
         Try
-            Dim dadosTb As New DataSet
+            Dim dadosTb As DataSet
             Dim spNome As String = "listaContatos"
 
 

@@ -21,7 +21,7 @@ namespace BLL
 			// Runs the "ListaCategorias" procedure on the "SQLServer" connection with no
 			// parameters and returns every table it yields.
 			string nomeStoredProcedure;
-			DataSet resultadoDS = new DataSet();
+			DataSet resultadoDS;
 			// Definir o procedure que deverá ser utilizado para acessar os dados na base de dados
 			nomeStoredProcedure = "ListaCategorias";
 			resultadoDS = (DataSet)DALGeneric.AcessoGenericoDB.ExecutarComando("SQLServer", nomeStoredProcedure, CommandType.StoredProcedure, null, DALGeneric.AcessoGenericoDB.TipoDeComando.ExecuteDataSet);
@@ -33,8 +33,7 @@ namespace BLL
 			// Returns only the "nome" column as text, in the order the query returns rows; an
 			// empty table gives an empty list.
 			string consultaSQL = "Select * from Categorias";
-			DataTable lista = new DataTable();
-			lista = (DataTable)DALGeneric.AcessoGenericoDB.ExecutarComando("SQLServer", consultaSQL, CommandType.Text, null, DALGeneric.AcessoGenericoDB.TipoDeComando.Datatable);
+			DataTable lista = (DataTable)DALGeneric.AcessoGenericoDB.ExecutarComando("SQLServer", consultaSQL, CommandType.Text, null, DALGeneric.AcessoGenericoDB.TipoDeComando.Datatable);
 			var listaCat = new List<string>();
 			foreach (DataRow row in lista.Rows)
 			{
@@ -51,8 +50,7 @@ namespace BLL
 			{
 				// The consultaSQL argument is not used; this fixed query always runs instead.
 				string selectCommandText = "Select * from Categorias";
-				DataTable oDataTable = new DataTable();
-				oDataTable = (DataTable)DALGeneric.AcessoGenericoDB.ExecutarComando("SQLServer", selectCommandText, CommandType.Text, null, DALGeneric.AcessoGenericoDB.TipoDeComando.Datatable);
+				DataTable oDataTable = (DataTable)DALGeneric.AcessoGenericoDB.ExecutarComando("SQLServer", selectCommandText, CommandType.Text, null, DALGeneric.AcessoGenericoDB.TipoDeComando.Datatable);
 				// An empty result is turned into an exception with an empty message instead of an
 				// empty list.
 				if (oDataTable.Rows.Count == 0)
